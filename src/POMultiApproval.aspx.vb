@@ -55,13 +55,13 @@ Public Class PharmacyStore_POMultiApproval
         GenFn.CheckSession()
         Dim dtInvSettings As DataTable
         Try
+            dtInvSettings = New PharmacyStoreBLL().GetInventorySettingsForHospital()
+            QtyDecimal = CInt(dtInvSettings.Rows(0)("HON_DECIMAL"))
+            invdecimal = CInt(dtInvSettings.Rows(0)("HON_INVENTORYDECIMAL"))
             If IsPostBack = False Then
                 txtFrmDate.Value = Date.Now.AddMonths(-1).ToString("dd/MM/yyyy", CultureInfo.InvariantCulture)
                 txtToDate.Value = Date.Now.ToString("dd/MM/yyyy", CultureInfo.InvariantCulture)
 
-                dtInvSettings = New PharmacyStoreBLL().GetInventorySettingsForHospital()
-                QtyDecimal = CInt(dtInvSettings.Rows(0)("HON_DECIMAL"))
-                invdecimal = CInt(dtInvSettings.Rows(0)("HON_INVENTORYDECIMAL"))
                 LoadApprovalLimits()
                 LoadRights()
                 SearchBtn_ServerClick(Nothing, Nothing)
