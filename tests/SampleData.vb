@@ -1,5 +1,5 @@
 Imports System.IO
-Imports System.Configuration
+Imports Cylaza.Mediware.CAS.Domain
 Imports Npgsql
 Imports NUnit.Framework
 
@@ -13,11 +13,7 @@ Public MustInherit Class SampleDataTest
 
     ''' <summary>Runs SQL with parameters given as name/value pairs and returns the first column of its first row.</summary>
     Protected Shared Function Query(ByVal sql As String, ByVal ParamArray args() As Object) As Object
-        Using con As New NpgsqlConnection(ConfigurationManager.ConnectionStrings("PharmacyStore").ConnectionString), cmd As New NpgsqlCommand(sql, con)
-            For i As Integer = 0 To args.Length - 1 Step 2
-                cmd.Parameters.AddWithValue(CStr(args(i)), args(i + 1))
-            Next
-            con.Open()
+        Using con As NpgsqlConnection = DataAccess.OpenConnection(), cmd As NpgsqlCommand = DataAccess.NewCommand(con, sql, args)
             Return cmd.ExecuteScalar()
         End Using
     End Function
