@@ -104,7 +104,7 @@ Public Class PharmacyStore_POMultiApproval
                         Dim rowCnt As Integer = 0
                         For Each drw As DataRow In dt.Rows
                             If (rowCnt > 50) Then Exit For
-                            sbHTML.AppendLine("<li><a href='javascript:void(0)' onclick=""javascript:InsertStore('" & StrConv(drw("PSC_DESC"), VbStrConv.ProperCase) & "','" & drw("ST_CODE") & "');"">" & Regex.Replace(StrConv(drw("PSC_DESC"), VbStrConv.ProperCase), paramData("sFilter").Replace(".", "\."), "<span style='color:red'>" & paramData("sFilter") & "</span>", RegexOptions.IgnoreCase) & "</a></li>")
+                            sbHTML.AppendLine("<li><a href='javascript:void(0)' onclick=""javascript:InsertStore('" & StrConv(drw("PSC_DESC"), VbStrConv.ProperCase) & "','" & drw("ST_CODE") & "');"">" & Regex.Replace(StrConv(drw("PSC_DESC"), VbStrConv.ProperCase), Regex.Escape(paramData("sFilter")), "<span style='color:red'>" & paramData("sFilter") & "</span>", RegexOptions.IgnoreCase) & "</a></li>")
                             rowCnt = rowCnt + 1
                         Next
                         sbHTML.AppendLine("</Ul>")
@@ -170,7 +170,7 @@ Public Class PharmacyStore_POMultiApproval
                     strExhtml.AppendLine("<tr>")
                     strExhtml.AppendLine("<td><b>Supplier</b></td>")
                     strExhtml.AppendLine("<td><b>:</b></td>")
-                    strExhtml.AppendLine("<td><div>" & If(IsDBNull(row("SUC_NAME")), "", row("SUC_NAME")) & "</div></td>")
+                    strExhtml.AppendLine("<td><div>" & HttpUtility.HtmlEncode(If(IsDBNull(row("SUC_NAME")), "", row("SUC_NAME"))) & "</div></td>")
 
                     strExhtml.AppendLine("<td><b>Order Type</b></td>")
                     strExhtml.AppendLine("<td><b>:</b></td>")
@@ -181,7 +181,7 @@ Public Class PharmacyStore_POMultiApproval
                         strExhtml.AppendLine("<td><b>Remarks</b></td>")
                         strExhtml.AppendLine("<td><b>:</b></td>")
                         strExhtml.AppendLine("<td colspan='4'>")
-                        strExhtml.AppendLine("<b>" & If(IsDBNull(row("POC_REMARK")), "", row("POC_REMARK")) & "</b>")
+                        strExhtml.AppendLine("<b>" & HttpUtility.HtmlEncode(If(IsDBNull(row("POC_REMARK")), "", row("POC_REMARK"))) & "</b>")
                         strExhtml.AppendLine("</td>")
                         strExhtml.AppendLine("</tr>")
                     End If
@@ -210,7 +210,7 @@ Public Class PharmacyStore_POMultiApproval
                         With drw
                             strExhtml.AppendLine("<tr>")
                             strExhtml.AppendLine("<td>" & drw("SL") & "</td>")
-                            strExhtml.AppendLine("<td title='" & drw("ITC_DESC") & "'><div class='overflowEllipsis'>" & drw("ITC_DESC") & "</div></td>")
+                            strExhtml.AppendLine("<td title='" & HttpUtility.HtmlEncode(drw("ITC_DESC")) & "'><div class='overflowEllipsis'>" & HttpUtility.HtmlEncode(drw("ITC_DESC")) & "</div></td>")
                             strExhtml.AppendLine("<td>" & drw("ITC_ALIAS") & "</td>")
                             strExhtml.AppendLine("<td  style='text-align:right;'>" & FormatNumber(.Item("PDN_QTY"), paramData("QtyDecimal"), TriState.UseDefault, TriState.UseDefault, TriState.False) & "</td>")
                             strExhtml.AppendLine("<td style='padding-left:.5em;'>" & drw("ITC_PURTYPE") & "</td>")
@@ -223,7 +223,7 @@ Public Class PharmacyStore_POMultiApproval
                             strExhtml.AppendLine("<td style='padding-left:.5em;'>" & drw("TXC_DESC") & "</td>")
                             strExhtml.AppendLine("<td style='text-align:right;'>" & FormatNumber(.Item("PDN_TAXAMT"), paramData("QtyDecimal"), TriState.UseDefault, TriState.UseDefault, TriState.False) & "</td>")
                             strExhtml.AppendLine("<td style='text-align:right;'>" & FormatNumber(.Item("PDN_VALUE"), paramData("QtyDecimal"), TriState.UseDefault, TriState.UseDefault, TriState.False) & "</td>")
-                            strExhtml.AppendLine("<td style='text-align:right;width:.5em;'><img src='../Img/view.png' title='View Last Three Purchases' alt='' class='GetItem' data-itemCode='" & drw("IT_CODE") & "' data-itemName='" & drw("ITC_DESC") & "'>" & "</td>")
+                            strExhtml.AppendLine("<td style='text-align:right;width:.5em;'><img src='../Img/view.png' title='View Last Three Purchases' alt='' class='GetItem' data-itemCode='" & drw("IT_CODE") & "' data-itemName='" & HttpUtility.HtmlEncode(drw("ITC_DESC")) & "'>" & "</td>")
                             strExhtml.AppendLine("</tr>")
 
                         End With
@@ -262,7 +262,7 @@ Public Class PharmacyStore_POMultiApproval
             If Not IsNothing(dt) Then
                 If dt.Rows.Count > 0 Then
                     sbHTML.Append("<div>")
-                    sbHTML.Append("<table class='CommonTable' style='width:100%;height:100%;colour:black; border:none;font-size: 16px;     font-family: Arial, Helvetica, sans-serif;'><tr><td>Last 3 Purchase details of <b style='color: rgb(255, 255, 255);background-color: #FF6600;padding: 5px;text-shadow: 1px 1px 2px #2F2626;'>" & ItemName & "</b></td></tr></table>")
+                    sbHTML.Append("<table class='CommonTable' style='width:100%;height:100%;colour:black; border:none;font-size: 16px;     font-family: Arial, Helvetica, sans-serif;'><tr><td>Last 3 Purchase details of <b style='color: rgb(255, 255, 255);background-color: #FF6600;padding: 5px;text-shadow: 1px 1px 2px #2F2626;'>" & HttpUtility.HtmlEncode(ItemName) & "</b></td></tr></table>")
                     sbHTML.Append("<table style='width:100%;' class='RulledTable'>")
                     sbHTML.Append("<tr>")
                     sbHTML.Append("<th style='' align='left'>Doc#</th>")
@@ -284,7 +284,7 @@ Public Class PharmacyStore_POMultiApproval
 
 
                         If Not IsDBNull(drw("Suplier")) Then
-                            sbHTML.Append("<td>" & StrConv(drw("Suplier"), VbStrConv.ProperCase) & "</td>")
+                            sbHTML.Append("<td>" & HttpUtility.HtmlEncode(StrConv(drw("Suplier"), VbStrConv.ProperCase)) & "</td>")
                         Else
                             sbHTML.Append("<td></td>")
                         End If
@@ -343,7 +343,7 @@ Public Class PharmacyStore_POMultiApproval
         Dim strLoc As String
 
         Dim frmdate As Date
-        Dim Todate As Date
+        Dim Todate As Date = Date.MaxValue
 
         Dim inGrn_slno As Integer
         Try

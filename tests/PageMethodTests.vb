@@ -7,12 +7,17 @@ Public Class PageMethodTests
 
     <Test>
     Public Sub ViewPODetailsShowsTheHeaderLinesAndTotalWithTheHospitalsDecimals()
-        Dim html As String = PageClient.SignIn("ANITA").CallMethod("ViewPODetails", "{""paramData"":{""pocslno"":""1"",""hocode"":""H1"",""QtyDecimal"":""2"",""RateRound"":""2""}}")
+        Const details As String = "{""paramData"":{""pocslno"":""1"",""hocode"":""H1"",""QtyDecimal"":""2"",""RateRound"":""2""}}"
+        Dim page As PageClient = PageClient.SignIn("ANITA")
+        Dim html As String = page.CallMethod("ViewPODetails", details)
         StringAssert.Contains("<b>PO/1001</b>", html)
         StringAssert.Contains("<b>Monthly stock</b>", html)
         Assert.AreEqual(2, CountOf(html, "class='GetItem'"), "two item lines")
         StringAssert.Contains(">562.50</td>", html)
         StringAssert.Contains("<b>1234.50</b>", html, "the total")
+
+        Query("UPDATE PO_HEADER SET POC_REMARK = 'Qty < 100 & urgent' WHERE POC_SLNO = 1")
+        StringAssert.Contains("<b>Qty &lt; 100 &amp; urgent</b>", page.CallMethod("ViewPODetails", details), "the remark shown as text")
     End Sub
 
     <Test>

@@ -21,6 +21,9 @@ Public Class PageTests
         Assert.IsNotNull(page.Field("txtSupplier"), "the store lookup of ALLOW_STORE_SELECTION_POAPPROVAL")
         StringAssert.Contains("1234.50", page.Row("PO/1001"), "the amount with the hospital's decimals")
         StringAssert.Contains("var QtyDecimal = '2'", page.Html)
+
+        Query("UPDATE SUPPLIER SET SUC_NAME = 'O''Neil <Medicals> & Co' WHERE SU_CODE = 'SU1'")
+        StringAssert.Contains("title='O&#39;Neil &lt;Medicals&gt; &amp; Co'", PageClient.SignIn("BINU").Row("PO/1001"), "the supplier's name shown as text")
     End Sub
 
     <Test>

@@ -424,8 +424,8 @@ Namespace ASP
             target.SetDataBoundString(0, System.Convert.ToString(Container.DataItem("PO_NO"), CultureInfo.CurrentCulture))
             target.SetDataBoundString(1, System.Convert.ToString(If(IsDBNull(Container.DataItem("POD_DATE")), "", Container.DataItem("POD_DATE")), CultureInfo.CurrentCulture))
             target.SetDataBoundString(2, System.Convert.ToString(Container.DataItem("PSC_DESC"), CultureInfo.CurrentCulture))
-            target.SetDataBoundString(3, System.Convert.ToString(Container.DataItem("SUC_NAME"), CultureInfo.CurrentCulture))
-            target.SetDataBoundString(4, System.Convert.ToString(Container.DataItem("SUC_NAME"), CultureInfo.CurrentCulture))
+            target.SetDataBoundString(3, System.Web.HttpUtility.HtmlEncode(System.Convert.ToString(Container.DataItem("SUC_NAME"), CultureInfo.CurrentCulture)))
+            target.SetDataBoundString(4, System.Web.HttpUtility.HtmlEncode(System.Convert.ToString(Container.DataItem("SUC_NAME"), CultureInfo.CurrentCulture)))
             target.SetDataBoundString(5, System.Convert.ToString(Container.DataItem("TOTAPPREQ"), CultureInfo.CurrentCulture))
         End Sub
 
