@@ -3,8 +3,6 @@ Imports Cylaza.Mediware.CAS.Core
 Imports System.Data
 Imports System.Text
 Imports System.Collections.Generic
-Imports System.Security.Cryptography
-Imports System.IO
 Imports System.Text.RegularExpressions
 Imports System.Web
 Imports System.Web.Services
@@ -51,8 +49,7 @@ Public Class PharmacyStore_POMultiApproval
     Public invdecimal As Integer
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim GenFn As New GenFunction
-        GenFn.CheckSession()
+        _genFn.CheckSession()
         Dim dtInvSettings As DataTable
         Try
             dtInvSettings = New PharmacyStoreBLL().GetInventorySettingsForHospital()
@@ -67,29 +64,24 @@ Public Class PharmacyStore_POMultiApproval
                 SearchBtn_ServerClick(Nothing, Nothing)
             End If
         Catch ex As Exception
-            Dim objEx As New GenFunction
-            objEx.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFn.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try
 
     End Sub
 
     <System.Web.Services.WebMethod()>
     Public Shared Function LoadAjax(ByVal paramData As Dictionary(Of String, String)) As String
-        Dim obj As New LabResultBLL
-        Dim dt As New DataTable
+        Dim dt As DataTable
         Dim sbHTML As New StringBuilder
-        sbHTML.Append("")
         Dim strHTML As String
         Dim strCodeorDesc As String = ""
-        Dim pShow As String = ""
 
         Try
             If Len(HttpContext.Current.Session("UserCode")) <= 0 Then
                 sbHTML.AppendLine("<Ul>")
                 sbHTML.AppendLine("<li><a><span style='color:red'>Session Expired</span></a><li>")
                 sbHTML.AppendLine("</Ul>")
-                strHTML = sbHTML.ToString
-                Return strHTML
+                Return sbHTML.ToString
             End If
             Select Case paramData("Type")
                 Case "STORE"
@@ -128,17 +120,8 @@ Public Class PharmacyStore_POMultiApproval
     <System.Web.Services.WebMethod()>
     Public Shared Function ViewPODetails(ByVal paramData As Dictionary(Of String, String)) As String
         Dim objBLL As New PharmacyStoreBLL
-        Dim objGen As GenFunction
-        Dim dtDetails As New DataTable
-        Dim tot_items As Int32
-        Dim strHtml As String
-        Dim sumPrate As Double
-
-        Dim sumDisAmt, sumTaxAmt, sumNetAmt As Double
-        Dim Header As String = ""
-        Dim strRoundoff As String = ""
-        Dim strNetAmount As String = ""
-        objGen = New GenFunction
+        Dim objGen As New GenFunction
+        Dim dtDetails As DataTable
         Dim strExhtml As New StringBuilder
 
         Try
@@ -254,7 +237,7 @@ Public Class PharmacyStore_POMultiApproval
     <System.Web.Services.WebMethod()>
     Public Shared Function lastThreePurchaseDetails(ItmCode As String, ItemName As String, QtyRound As Integer, RateRound As Integer) As String
         Dim obj As New IndentPreparationBLL
-        Dim dt As New DataTable
+        Dim dt As DataTable
         Dim sbHTML As New StringBuilder
         Dim _genFn As New GenFunction
         Try
@@ -338,18 +321,12 @@ Public Class PharmacyStore_POMultiApproval
     End Sub
 
     Sub FillRepeater()
-        Dim objBLL As New PharmacyStoreBLL
-        Dim dt As New DataTable
-        Dim strLoc As String
+        Dim dt As DataTable
 
         Dim frmdate As Date
         Dim Todate As Date = Date.MaxValue
 
-        Dim inGrn_slno As Integer
         Try
-
-
-            dt = New DataTable
             Dim strSUC_CODE As String = hidSuCode.Value.Trim
             If txtFrmDate.Value.Trim.Length > 0 Then
                 If _genFn.ConvertToDate(txtFrmDate.Value.Trim, frmdate, "dd/MM/yyyy") = False Then
@@ -371,12 +348,10 @@ Public Class PharmacyStore_POMultiApproval
                 txtFrmDate.Focus()
                 Exit Sub
             End If
-            Dim strstores As String
-            strstores = ""
-            Dim dt1 As New DataTable
-            dt1 = New PharmacyStoreBLL().GetStore(Session("HoCode"), "", "", "Y")
-            If dt1.Rows.Count > 0 Then
-                For Each drw As DataRow In dt1.Rows
+            Dim strstores As String = ""
+            Dim dtStores As DataTable = New PharmacyStoreBLL().GetStore(Session("HoCode"), "", "", "Y")
+            If dtStores.Rows.Count > 0 Then
+                For Each drw As DataRow In dtStores.Rows
                     If strstores <> "" Then
                         strstores = strstores + "','"
                     End If
@@ -384,7 +359,6 @@ Public Class PharmacyStore_POMultiApproval
                 Next
             End If
 
-            strLoc = ""
             Dim showDetails As String = ""
             If chkAboveLimit.Checked = True Then
                 showDetails = "A"
@@ -406,8 +380,7 @@ Public Class PharmacyStore_POMultiApproval
             End If
 
         Catch ex As Exception
-            Dim GenFn As New GenFunction
-            GenFn.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
+            _genFn.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " + HttpContext.Current.Request.RawUrl, ex, "", "")
 
         Finally
 
@@ -417,41 +390,38 @@ Public Class PharmacyStore_POMultiApproval
     Protected Sub btnSave_ServerClick(sender As Object, e As EventArgs) Handles btnSave.ServerClick
         Try
             Dim anyChecked As Boolean = False
-            Dim dt As New DataTable
             Dim objPH As New PharmacyStoreBLL
-            Dim strPocSLNO(100) As String
             Dim lstItems As New List(Of POApprove)
-            Dim objppl As Cylaza.Mediware.CAS.Core.POApprove
+            Dim objApproval As POApprove
             Dim saveStatus As Boolean = False
 
-            Dim GenFn As New GenFunction
             Dim userLevel As String = GetUserApprovalLevel()
             Me.hidUserLevel.Value = userLevel
             With rptGRNWiseSearch
                 For i = 0 To .Items.Count - 1
                     If CType(.Items(i).FindControl("chkAppprove"), CheckBox).Checked = True Or CType(.Items(i).FindControl("ChkReject"), CheckBox).Checked = True Then
                         anyChecked = True
-                        objppl = New POApprove
-                        objppl.POC_SLNO = CType(.Items(i).FindControl("hidpocslno"), HtmlInputHidden).Value
-                        objppl.PO_APPR_USR = Session("UserCode")
-                        objppl.POC_APPREMARK = CType(.Items(i).FindControl("txtRemarks"), TextBox).Text
-                        objppl.TotApprovalLevel = Val(CType(.Items(i).FindControl("hidTotApp"), HtmlInputHidden).Value)
-                        objppl.AppCompletedLevel = Val(CType(.Items(i).FindControl("hidTotCompApp"), HtmlInputHidden).Value)
-                        objppl.Rejected = CType(.Items(i).FindControl("ChkReject"), CheckBox).Checked
-                        objppl.ApprovingLevel = Val(userLevel)
-                        lstItems.Add(objppl)
+                        objApproval = New POApprove
+                        objApproval.POC_SLNO = CType(.Items(i).FindControl("hidpocslno"), HtmlInputHidden).Value
+                        objApproval.PO_APPR_USR = Session("UserCode")
+                        objApproval.POC_APPREMARK = CType(.Items(i).FindControl("txtRemarks"), TextBox).Text
+                        objApproval.TotApprovalLevel = Val(CType(.Items(i).FindControl("hidTotApp"), HtmlInputHidden).Value)
+                        objApproval.AppCompletedLevel = Val(CType(.Items(i).FindControl("hidTotCompApp"), HtmlInputHidden).Value)
+                        objApproval.Rejected = CType(.Items(i).FindControl("ChkReject"), CheckBox).Checked
+                        objApproval.ApprovingLevel = Val(userLevel)
+                        lstItems.Add(objApproval)
                     End If
                 Next
             End With
             If anyChecked = False Then
-                GenFn.RunScript(Me, "ShowError('Warning','Please select a Purchase Order')", False)
+                _genFn.RunScript(Me, "ShowError('Warning','Please select a Purchase Order')", False)
                 Exit Sub
             End If
             saveStatus = objPH.UpdatePOApprDispMultiLevel(lstItems)
             If saveStatus = True Then
-                GenFn.RunScript(Me, "ShowError('Information','Purchase Order approval complete')", False)
+                _genFn.RunScript(Me, "ShowError('Information','Purchase Order approval complete')", False)
             Else
-                GenFn.RunScript(Me, "ShowError('Warning','Purchase Order approval Failed')", False)
+                _genFn.RunScript(Me, "ShowError('Warning','Purchase Order approval Failed')", False)
             End If
             FillRepeater()
         Catch ex As Exception
@@ -464,10 +434,7 @@ Public Class PharmacyStore_POMultiApproval
 
     Sub LoadRights()
         Dim objMnu As New MenuBLL
-        Dim dtResult As New DataTable
-        Dim sbHTML As New StringBuilder
-        Dim strHTML As String = ""
-        Dim dtLocation As New DataTable
+        Dim dtResult As DataTable
 
         dtResult = objMnu.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), "PS", "S", "")
         If dtResult.Select("CMENU_UNIQUEID='ALLOW_STORE_SELECTION_POAPPROVAL'").Count > 0 Then
@@ -564,16 +531,7 @@ Public Class PharmacyStore_POMultiApproval
     <System.Web.Services.WebMethod()> _
     Public Shared Function GetPOTermsonditions(ByVal paramData As Dictionary(Of String, String)) As String
 
-        Dim objBLL As New PharmacyStoreBLL
-        Dim objGen As GenFunction
-        Dim dtDetails As New DataTable
-
-        Dim strHtml As String
-        Dim sumDisAmt, sumTaxAmt, sumNetAmt As Double
-        Dim Header As String = ""
-        Dim strRoundoff As String = ""
-        Dim strNetAmount As String = ""
-        objGen = New GenFunction
+        Dim objGen As New GenFunction
         Dim strExhtml As New StringBuilder
 
         Try

@@ -2,7 +2,7 @@ Imports Cylaza.Mediware.CAS.Core
 Imports Cylaza.Mediware.CAS.Domain
 Imports NUnit.Framework
 
-''' <summary>Approving and rejecting POs (job 5): through the page, and the rules of UpdatePOApprDispMultiLevel.</summary>
+''' <summary>Approving and rejecting POs: through the page, and the rules of UpdatePOApprDispMultiLevel.</summary>
 <TestFixture>
 Public Class ApprovalTests
     Inherits SampleDataTest

@@ -1,6 +1,6 @@
 Imports NUnit.Framework
 
-''' <summary>The page methods behind the pop-ups and the store lookup (jobs 6 to 10), as JSON POSTs to the started program.</summary>
+''' <summary>The page methods behind the pop-ups and the store lookup, as JSON POSTs to the started program.</summary>
 <TestFixture>
 Public Class PageMethodTests
     Inherits SampleDataTest

@@ -2,7 +2,7 @@ Imports System.Globalization
 Imports System.Net
 Imports NUnit.Framework
 
-''' <summary>Opening the page, signing in, searching and the list's rows (jobs 1 to 4), through the started program.</summary>
+''' <summary>Opening the page, signing in, searching and the list's rows, through the started program.</summary>
 <TestFixture>
 Public Class PageTests
     Inherits SampleDataTest
