@@ -15,11 +15,16 @@ if [ ${#missing[@]} -gt 0 ]; then
     DEBIAN_FRONTEND=noninteractive apt-get install -y -qq "${missing[@]}" >/dev/null
 fi
 
+# Waits for a server that is starting or stopping, and starts it when none runs.
 STARTED_PG=0
-if ! pg_ctlcluster 15 main status >/dev/null 2>&1; then
-    pg_ctlcluster 15 main start
-    STARTED_PG=1
-fi
+for _ in $(seq 30); do
+    pg_isready -q && break
+    if ! pg_ctlcluster 15 main status >/dev/null 2>&1; then
+        pg_ctlcluster 15 main start
+        STARTED_PG=1
+    fi
+    sleep 1
+done
 as_postgres() { (cd / && su postgres -c "psql -qtAc \"$1\""); }
 [ "$(as_postgres "SELECT 1 FROM pg_roles WHERE rolname = 'pharmacy'")" = 1 ] ||
     as_postgres "CREATE ROLE pharmacy LOGIN PASSWORD 'pharmacy'"
